@@ -321,7 +321,7 @@ Public Class frmFactPendientes
         End Try
 
 
-        ' STOCK takes its CUIT from ObtenerCuitStock and does not load FCE points of sale here.
+        ' STOCK takes its CUIT from ObtenerCuitStock and has no FCE points of sale.
         If SistemaSolrotia = "ADALL" Then
             arrPtosVta = ObtenerPtosVta()
             arrPtosVtaFCE = ObtenerPtosVtaFCE()
@@ -332,6 +332,7 @@ Public Class frmFactPendientes
             FEAuth.Cuit = objP.ObtenerCuit
         ElseIf SistemaSolrotia = "STOCK" Then
             arrPtosVta = ObtenerPtosVta_Stock()
+            arrPtosVtaFCE = New Integer() {}
             FEAuth.Cuit = objP.ObtenerCuitStock
         End If
         FEAuth.Sign = fe.Sign
@@ -1242,13 +1243,13 @@ Public Class frmFactPendientes
         strZero = Strings.Right(strResult, cantPos)
     End Function
     ''' <summary>
-    ''' This returns True only on a 200 from a fixed public site; any exception counts as no
-    ''' connection. The request runs on the UI thread.
+    ''' This returns True only on a 200 from the address in the setting UrlTesteoInternet; any
+    ''' exception counts as no connection. The request runs on the UI thread.
     ''' </summary>
     Public Function GotInternet() As Boolean
         Dim result As Boolean = False
         Try
-            Dim request As Net.HttpWebRequest = DirectCast(System.Net.HttpWebRequest.Create("https://www.google.com"), System.Net.HttpWebRequest)
+            Dim request As Net.HttpWebRequest = DirectCast(System.Net.HttpWebRequest.Create(My.Settings.UrlTesteoInternet), System.Net.HttpWebRequest)
             Dim response As System.Net.HttpWebResponse = DirectCast(request.GetResponse(), System.Net.HttpWebResponse)
             request.Abort()
             If response.StatusCode = Net.HttpStatusCode.OK Then

@@ -704,7 +704,7 @@ Public Class frmFactXPendientes
     Public Function GotInternet() As Boolean
         Dim Response As Net.HttpWebResponse
         Try
-            Dim Request As Net.HttpWebRequest = Net.HttpWebRequest.Create("https://www.google.com")
+            Dim Request As Net.HttpWebRequest = Net.HttpWebRequest.Create(My.Settings.UrlTesteoInternet)
             Response = Request.GetResponse()
             Request.Abort()
             ' This is True only when the request gets an HTTP 200 answer. Any exception, including
