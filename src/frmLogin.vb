@@ -9,6 +9,8 @@ Public Class frmLogin
         Dim ayuda As New frmAyuda
         ayuda.Ayudade = SOLROTIA.Framework.Tipos.eAyuda.Personal
         ayuda.ShowDialog()
+        ' frmAyuda ends by hiding itself; under Mono that leaves this form disabled.
+        Me.Enabled = True
         ' Closing the help without a double click leaves Id at 0 and the field as it was.
         If ayuda.Id <> 0 Then
             txtUsuario.Text = CStr(ayuda.Id)
