@@ -1,0 +1,138 @@
+' Test helpers: a fresh database from the shipped schema and the try data, the stand-in on a free
+' port with the program's settings and parameters pointed at it (Entorno), and a script that drives
+' the program's windows from a WinForms timer while they run modally (Guion).
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+Friend Class Entorno
+    Implements IDisposable
+
+    Public Const Base As String = "zenvelin-tests.db"
+    Public Shared ReadOnly Raiz As String = BuscarRaiz(AppDomain.CurrentDomain.BaseDirectory)
+    Public ReadOnly Url As String
+    Private ReadOnly servidor As AfipStub.Servidor
+
+    Public Sub New()
+        IO.File.Delete(Base)
+        Ejecutar(IO.File.ReadAllText(IO.Path.Combine(Raiz, "src", "DBL", "solrotia.sql")))
+        Ejecutar(IO.File.ReadAllText(IO.Path.Combine(Raiz, "stubs", "datos.sql")))
+
+        Dim libre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        libre.Start()
+        Dim puerto As Integer = CType(libre.LocalEndpoint, Net.IPEndPoint).Port
+        libre.Stop()
+        servidor = New AfipStub.Servidor(puerto)
+        servidor.Iniciar()
+
+        Url = "http://127.0.0.1:" & puerto & "/"
+        Global.ZENVELIN.My.MySettings.Default("ZENVELIN_wsw_Service") = Url & "wsfev1/service.asmx"
+        Global.ZENVELIN.My.MySettings.Default("ZENVELIN_wswx_Service") = Url & "wsfexv1/service.asmx"
+        Global.ZENVELIN.My.MySettings.Default("UrlTesteoInternet") = Url
+        Ejecutar("UPDATE Parametros SET Wsaa = @wsaa, CertificadoPath = @cert", "@wsaa", Url & "ws/services/LoginCms",
+                 "@cert", IO.Path.Combine(Raiz, "stubs", "certificado.p12"))
+    End Sub
+
+    Private Shared Function BuscarRaiz(ByVal carpeta As String) As String
+        Do Until IO.File.Exists(IO.Path.Combine(carpeta, "src", "DBL", "solrotia.sql"))
+            carpeta = IO.Path.GetDirectoryName(carpeta.TrimEnd(IO.Path.DirectorySeparatorChar))
+        Loop
+        Return carpeta
+    End Function
+
+    Public Shared Sub Ejecutar(ByVal sql As String, ByVal ParamArray parametros() As Object)
+        Consultar(sql, parametros)
+    End Sub
+
+    ''' <summary>
+    ''' The first value of the first row, or Nothing.
+    ''' </summary>
+    Public Shared Function Consultar(ByVal sql As String, ByVal ParamArray parametros() As Object) As Object
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Base & ";Version=3;")
+            cn.Open()
+            Using cmd As New Mono.Data.Sqlite.SqliteCommand(sql, cn)
+                For i As Integer = 0 To parametros.Length - 2 Step 2
+                    cmd.Parameters.AddWithValue(CStr(parametros(i)), parametros(i + 1))
+                Next
+                Dim valor As Object = cmd.ExecuteScalar()
+                Return If(IsDBNull(valor), Nothing, valor)
+            End Using
+        End Using
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        servidor.Detener()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Dispose()
+        Next
+    End Sub
+End Class
+
+''' <summary>
+''' Steps that run, one after another, once the window each waits for is open; message boxes are
+''' answered (OK, or Respuesta) and their texts kept in Mensajes.
+''' </summary>
+Friend Class Guion
+    Public ReadOnly Mensajes As New List(Of String)
+    Public Respuesta As DialogResult = DialogResult.OK
+    Private ReadOnly pasos As New List(Of KeyValuePair(Of Func(Of Form), Action(Of Form)))
+    Private WithEvents reloj As New Timer With {.Interval = 50}
+    Private ReadOnly cronometro As New Diagnostics.Stopwatch
+    Private falla As Exception
+
+    ''' <summary>
+    ''' Adds a step that runs once a visible, enabled T is open. A step that opens a modal window
+    ''' may be followed by steps for that window.
+    ''' </summary>
+    Public Sub Paso(Of T As Form)(ByVal accion As Action(Of T))
+        pasos.Add(New KeyValuePair(Of Func(Of Form), Action(Of Form))(
+                  Function() Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible AndAlso x.Enabled),
+                  Sub(f) accion(CType(f, T))))
+    End Sub
+
+    ''' <summary>
+    ''' Runs the program's code with the steps driving it, then rethrows what a step threw.
+    ''' </summary>
+    Public Sub Correr(ByVal programa As Action)
+        cronometro.Start()
+        reloj.Start()
+        Try
+            programa()
+        Finally
+            reloj.Stop()
+        End Try
+        If falla IsNot Nothing Then Throw New Exception(falla.Message & " | mensajes: " & String.Join(" / ", Mensajes), falla)
+        Assert.True(pasos.Count = 0, "Quedaron pasos sin ventana; mensajes: " & String.Join(" / ", Mensajes))
+    End Sub
+
+    Private Sub reloj_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles reloj.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If f.GetType().FullName = "System.Windows.Forms.MessageBox+MessageBoxForm" Then
+                Mensajes.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
+                Dim boton As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Respuesta)
+                If boton IsNot Nothing Then boton.PerformClick() Else f.Close()
+                Return
+            End If
+        Next
+        If falla Is Nothing AndAlso cronometro.Elapsed.TotalSeconds > 90 Then falla = New TimeoutException("El guion no terminó")
+        If falla Is Nothing AndAlso pasos.Count > 0 Then
+            Dim ventana As Form = pasos(0).Key.Invoke()
+            If ventana Is Nothing Then Return
+            Dim accion As Action(Of Form) = pasos(0).Value
+            pasos.RemoveAt(0)
+            ' Run from the message loop, not inside Tick: under Mono a timer does not tick again
+            ' while its handler runs, and the step may open a modal window.
+            ventana.BeginInvoke(New MethodInvoker(Sub()
+                                                      Try
+                                                          accion(ventana)
+                                                      Catch ex As Exception
+                                                          If falla Is Nothing Then falla = ex
+                                                      End Try
+                                                  End Sub))
+        End If
+        If falla IsNot Nothing Then
+            pasos.Clear()
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+                f.Close()
+            Next
+        End If
+    End Sub
+End Class
