@@ -6,8 +6,12 @@ Namespace Global.SOLROTIA.DBL
     ''' </summary>
     Friend Module Conexion
 
+        ' Read once, at the first use of the data layer: under Mono the first call to a web
+        ' service replaces the configuration the application settings are read from.
+        Private ReadOnly Cadena As String = System.Configuration.ConfigurationSettings.AppSettings.Item("ConexionSOLROTIA").ToString
+
         Private Function Abrir() As Mono.Data.Sqlite.SqliteConnection
-            Dim cn As New Mono.Data.Sqlite.SqliteConnection(System.Configuration.ConfigurationSettings.AppSettings.Item("ConexionSOLROTIA").ToString)
+            Dim cn As New Mono.Data.Sqlite.SqliteConnection(Cadena)
             cn.Open()
             Return cn
         End Function

@@ -3,7 +3,8 @@
 ' (FEXGetLast_CMP, FEXGetPARAM_UMed, FEXGetPARAM_Incoterms, FEXAuthorize, FEXGetCMP), answered in
 ' SOAP 1.1 from an HttpListener on 127.0.0.1. It checks the CMS signature and the times of each
 ' ticket request and remembers the tickets it issues; it keeps the last number per CUIT, point of
-' sale and type, authorizes only the next number and only when the amounts add up, and remembers
+' sale and type, authorizes only the next number and only when the amounts add up and the voucher
+' carries what its type requires (document type, FCE optionals, associated vouchers), and remembers
 ' what it authorized. A GET on any address answers 200, for the program's connection check.
 Public Class Servidor
     Private Shared ReadOnly Soap As XNamespace = "http://schemas.xmlsoap.org/soap/envelope/"
@@ -11,6 +12,9 @@ Public Class Servidor
     Private Shared ReadOnly Fe As XNamespace = "http://ar.gov.afip.dif.FEV1/"
     Private Shared ReadOnly Fex As XNamespace = "http://ar.gov.afip.dif.fexv1/"
     Private Shared ReadOnly Invariante As Globalization.CultureInfo = Globalization.CultureInfo.InvariantCulture
+
+    Private Shared ReadOnly ClaseA As Integer() = {1, 2, 3, 201, 202, 203}
+    Private Shared ReadOnly FacturasFCE As Integer() = {201, 206, 211}
 
     Private Class Ticket
         Public Servicio, Sign As String
@@ -167,6 +171,7 @@ Public Class Servidor
     Private Function FECAESolicitar(ByVal cuit As String, ByVal req As XElement) As XElement
         Dim cab As XElement = Hijo(req, "FeCabReq")
         Dim prefijo As String = Clave(cuit, Valor(cab, "PtoVta"), Valor(cab, "CbteTipo"))
+        Dim tipo As Integer = CInt(Valor(cab, "CbteTipo"))
         Dim detalles As New List(Of XElement)
         Dim rechazados As Integer = 0
         For Each det As XElement In Hijo(req, "FeDetReq").Elements()
@@ -181,6 +186,17 @@ Public Class Servidor
             If Suma(det, "AlicIva", "Importe") <> Importe(det, "ImpIVA") Then obs.Add(Observacion(10051, "La suma de las alícuotas de IVA debe ser ImpIVA"))
             If Suma(det, "Tributo", "Importe") <> Importe(det, "ImpTrib") Then obs.Add(Observacion(10055, "La suma de los tributos debe ser ImpTrib"))
             If Not Date.TryParseExact(Valor(det, "CbteFch"), "yyyyMMdd", Invariante, Globalization.DateTimeStyles.None, fecha) Then obs.Add(Observacion(10015, "CbteFch no es una fecha yyyyMMdd"))
+            If ClaseA.Contains(tipo) AndAlso Valor(det, "DocTipo") <> "80" Then obs.Add(Observacion(10013, "Para comprobantes clase A DocTipo debe ser 80 (CUIT)"))
+            If Valor(det, "DocTipo") = "99" AndAlso CLng(Valor(det, "DocNro")) <> 0 Then obs.Add(Observacion(10016, "Con DocTipo 99 DocNro debe ser 0"))
+            If tipo > 200 Then
+                Dim opcionales As List(Of String) = det.Descendants().Where(Function(x) x.Name.LocalName = "Opcional").Select(Function(x) Valor(x, "Id")).ToList()
+                If FacturasFCE.Contains(tipo) Then
+                    If Not opcionales.Contains("2101") Then obs.Add(Observacion(10168, "Las facturas FCE deben informar el CBU del emisor (opcional 2101)"))
+                Else
+                    If Hijo(det, "CbteAsoc") Is Nothing Then obs.Add(Observacion(10150, "Las notas de débito y crédito FCE deben informar sus comprobantes asociados"))
+                    If Not opcionales.Contains("22") Then obs.Add(Observacion(10173, "Las notas de débito y crédito FCE deben informar el opcional 22"))
+                End If
+            End If
 
             Dim resp As New XElement(Fe + "FECAEDetResponse", New XElement(Fe + "CbteDesde", nro), New XElement(Fe + "CbteHasta", nro))
             If obs.Count > 0 Then
@@ -214,6 +230,8 @@ Public Class Servidor
             falla = ErrorFex(1003, "La suma de los Pro_total_item debe ser Imp_total")
         ElseIf Not Date.TryParseExact(Valor(cmp, "Fecha_cbte"), "yyyyMMdd", Invariante, Globalization.DateTimeStyles.None, fecha) Then
             falla = ErrorFex(1004, "Fecha_cbte no es una fecha yyyyMMdd")
+        ElseIf CInt(Valor(cmp, "Cbte_Tipo")) <> 19 AndAlso Hijo(cmp, "Cmp_asoc") Is Nothing Then
+            falla = ErrorFex(1006, "Las notas de débito y crédito deben informar sus comprobantes asociados")
         End If
         If falla IsNot Nothing Then Return Respuesta(Fex, "FEXAuthorize", falla)
 

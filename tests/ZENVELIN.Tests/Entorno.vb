@@ -15,6 +15,9 @@ Friend Class Entorno
         IO.File.Delete(Base)
         Ejecutar(IO.File.ReadAllText(IO.Path.Combine(Raiz, "src", "DBL", "solrotia.sql")))
         Ejecutar(IO.File.ReadAllText(IO.Path.Combine(Raiz, "stubs", "datos.sql")))
+        ' The data layer reads its connection string at its first use, which must come before the
+        ' first web-service call of the test run (see SOLROTIA.DBL.Conexion).
+        Assert.Equal("20111111112", New SOLROTIA.DBL.Parametros().ObtenerCuit())
 
         Dim libre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         libre.Start()
@@ -56,6 +59,75 @@ Friend Class Entorno
                 Return If(IsDBNull(valor), Nothing, valor)
             End Using
         End Using
+    End Function
+
+    ''' <summary>
+    ''' Starts the program with company 1, as `ZENVELIN.exe 1` does, runs accion in its main window
+    ''' and closes it; returns the script with the messages shown.
+    ''' </summary>
+    Public Function EnPrincipal(ByVal accion As Action(Of frmPrincipal), Optional ByVal sistema As String = "ADALL") As Guion
+        Dim guion As New Guion
+        guion.Paso(Of frmPrincipal)(Sub(p)
+                                        Principal.SistemaSolrotia = sistema
+                                        Try
+                                            accion(p)
+                                        Finally
+                                            p.Close()
+                                        End Try
+                                    End Sub)
+        guion.Correr(Sub() Principal.main(New String() {"1"}))
+        Return guion
+    End Function
+
+    ''' <summary>
+    ''' Opens a window from a menu item of the main window and returns it.
+    ''' </summary>
+    Public Shared Function Abrir(Of T As Form)(ByVal item As ToolStripMenuItem) As T
+        item.PerformClick()
+        Return Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
+    ''' <summary>
+    ''' Ticks the rows of the pending-invoice grid given as type and number, "FA 000100000001".
+    ''' </summary>
+    Public Shared Sub Marcar(ByVal grilla As DataGridView, ByVal ParamArray comprobantes() As String)
+        For Each fila As DataGridViewRow In grilla.Rows
+            If comprobantes.Contains(fila.Cells("Tipo Refe").Value & " " & fila.Cells("Nro. Refe").Value) Then fila.Cells(0).Value = True
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The last number shown in a number grid for a type and point of sale.
+    ''' </summary>
+    Public Shared Function UltimoMostrado(ByVal grilla As DataGridView, ByVal tipo As String, ByVal pto As String) As String
+        Return CStr(grilla.Rows.Cast(Of DataGridViewRow)().First(Function(f) CStr(f.Cells(0).Value) = tipo AndAlso CStr(f.Cells(1).Value) = pto).Cells(2).Value)
+    End Function
+
+    ''' <summary>
+    ''' Adds an invoice of the company, dated today, with its associated vouchers' entries.
+    ''' </summary>
+    Public Shared Sub Factura(ByVal nroAsi As Integer, ByVal tipo As String, ByVal nroRefe As String, ByVal fce As Boolean, ByVal cliente As Integer,
+                              ByVal gravado21 As Decimal, ByVal iva21 As Decimal, ByVal ParamArray asociados() As Integer)
+        Ejecutar("INSERT INTO Fac_cab (Mes_conta, Tipo_asi, Nro_asi, Empresa, Tipo_refe, Nro_refe, FCE, FCE_CBU, Fecha, F_vto, Cliente, Gravado_21, IVA_21, Total)" &
+                 " VALUES (@mes, 'VT', @nro, 'PRUEBA', @tipo, @refe, @fce, '0110000000000000000001', @fecha, @fecha, @cliente, @grav, @iva, @total)",
+                 "@mes", Mes, "@nro", nroAsi, "@tipo", tipo, "@refe", nroRefe, "@fce", fce, "@fecha", Date.Today, "@cliente", cliente,
+                 "@grav", gravado21, "@iva", iva21, "@total", gravado21 + iva21)
+        For Each asociado As Integer In asociados
+            Ejecutar("INSERT INTO Cmps_asoc VALUES (@mes, 'VT', @nro, @mes, 'VT', @asoc)", "@mes", Mes, "@nro", nroAsi, "@asoc", asociado)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The accounting month of the try data.
+    ''' </summary>
+    Public Shared ReadOnly Property Mes As String
+        Get
+            Return Date.Now.ToString("yyyyMM")
+        End Get
+    End Property
+
+    Public Shared Function CaeDe(ByVal nroAsi As Integer) As String
+        Return CStr(Consultar("SELECT Cai FROM Fac_cae WHERE Nro_asi = @nro", "@nro", nroAsi))
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
