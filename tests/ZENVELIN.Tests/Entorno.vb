@@ -179,8 +179,7 @@ Friend Class Guion
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If f.GetType().FullName = "System.Windows.Forms.MessageBox+MessageBoxForm" Then
                 Mensajes.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                Dim boton As Button = f.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = Respuesta)
-                If boton IsNot Nothing Then boton.PerformClick() Else f.Close()
+                f.DialogResult = Respuesta
                 Return
             End If
         Next
