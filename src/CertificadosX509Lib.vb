@@ -8,7 +8,7 @@ Class CertificadosX509Lib
     ''' Loads the certificate, with its private key, from a PKCS#12 file that has no password.
     ''' </summary>
     Public Shared Function ObtieneCertificadoDesdeArchivo(ByVal argArchivo As String) As Security.Cryptography.X509Certificates.X509Certificate2
-        Return New Security.Cryptography.X509Certificates.X509Certificate2(IO.File.ReadAllBytes(argArchivo), "", Security.Cryptography.X509Certificates.X509KeyStorageFlags.Exportable)
+        Return New Security.Cryptography.X509Certificates.X509Certificate2(IO.File.ReadAllBytes(argArchivo), "")
     End Function
 
     ''' <summary>
