@@ -7,7 +7,6 @@ Public Class FacturacionTests
             Dim guion As Guion = entorno.EnPrincipal(
                 Sub(p)
                     Dim f As frmFactPendientes = Entorno.Abrir(Of frmFactPendientes)(p.FacturaciónToolStripMenuItem)
-                    IO.File.AppendAllText("/tmp/dbg.log", "grdA=" & f.grdA.Rows.Count & " ds=" & (f.griFac.DataSource IsNot Nothing) & " vis=" & f.Visible & " created=" & f.IsHandleCreated & " mdi=" & (f.MdiParent Is p) & vbLf)
                     Assert.Equal(3, f.griFac.Rows.Count)
                     Assert.Equal("00000000", Entorno.UltimoMostrado(f.grdA, "FA", "0001"))
                     Entorno.Marcar(f.griFac, "FA 000100000001", "FA 000100000002")
@@ -42,7 +41,6 @@ Public Class FacturacionTests
                     f.cmdObtenerCae.PerformClick()
                     Entorno.Marcar(f.griFac, "FB 000100000001")
                     f.cmdObtenerCae.PerformClick()
-                    IO.File.AppendAllText("/tmp/dbg.log", "grdA=" & f.grdA.Rows.Count & " ds=" & (f.griFac.DataSource IsNot Nothing) & " vis=" & f.Visible & " created=" & f.IsHandleCreated & " mdi=" & (f.MdiParent Is p) & vbLf)
                     Assert.Equal(3, f.griFac.Rows.Count)
                 End Sub)
 
