@@ -5,7 +5,8 @@ Public Class DatosTests
     Public Sub LasListasDePendientesSeparanLocalesDeExportacionYSeCinenALaBase()
         Using entorno As New Entorno
             Entorno.Ejecutar("INSERT INTO Fac_cab (Mes_conta, Tipo_asi, Nro_asi, Empresa, Tipo_refe, Nro_refe, Fecha, F_vto, Cliente, Total)" &
-                             " VALUES (@mes, 'VT', 9, 'OTRA', 'FA', '000100000001', @hoy, @hoy, 1, 100)", "@mes", Entorno.Mes, "@hoy", Date.Today)
+                             " VALUES (@mes, @tipoasi, @nro, @empresa, @tipo, @refe, @hoy, @hoy, @cliente, @total)", "@mes", Entorno.Mes, "@tipoasi", "VT",
+                             "@nro", 9, "@empresa", "OTRA", "@tipo", "FA", "@refe", "000100000001", "@hoy", Date.Today, "@cliente", 1, "@total", 100)
             Dim fac As New SOLROTIA.DBL.Fac_cab
             fac.Empresa = "PRUEBA"
             Dim locales As DataTable = fac.TraerSinCae().Tables(0)
@@ -39,15 +40,15 @@ Public Class DatosTests
             Assert.Equal(2, New SOLROTIA.DBL.Fac_Cab_Rep().TraerSinCae().Tables(0).Rows.Count)
             Assert.Equal(2, New SOLROTIA.DBL.Fac_Cab_Stock().TraerSinCae("PRUEBA").Tables(0).Rows.Count)
             Assert.Equal(1, New SOLROTIA.DBL.Fac_Cab_Rep().TraerSinCaeX().Tables(0).Rows.Count)
-            Assert.Equal("000100000001", Entorno.Consultar("SELECT Nro_refe FROM Fac_cae WHERE Nro_asi = 1"))
-            Assert.Equal(New Date(2027, 1, 10), CDate(Entorno.Consultar("SELECT F_cai FROM Fac_cae WHERE Nro_asi = 4")))
+            Assert.Equal("000100000001", Entorno.Consultar("SELECT Nro_refe FROM Fac_cae WHERE Nro_asi = @nro", "@nro", 1))
+            Assert.Equal(New Date(2027, 1, 10), CDate(Entorno.Consultar("SELECT F_cai FROM Fac_cae WHERE Nro_asi = @nro", "@nro", 4)))
         End Using
     End Sub
 
     <Fact>
     Public Sub LosComprobantesAsociadosVuelvenPorAsientoYNothingSinEllos()
         Using entorno As New Entorno
-            Entorno.Ejecutar("INSERT INTO Cmps_asoc VALUES (@mes, 'VT', 3, @mes, 'VT', 1)", "@mes", Entorno.Mes)
+            Entorno.Ejecutar("INSERT INTO Cmps_asoc VALUES (@mes, @tipo, @nro, @mes, @tipo, @asoc)", "@mes", Entorno.Mes, "@tipo", "VT", "@nro", 3, "@asoc", 1)
             Dim ws As New SOLROTIA.DBL.clsWSFEX
             ws.Mes_Conta = Entorno.Mes
             ws.Tipo_Asi = "VT"

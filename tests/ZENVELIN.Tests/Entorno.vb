@@ -109,11 +109,11 @@ Friend Class Entorno
     Public Shared Sub Factura(ByVal nroAsi As Integer, ByVal tipo As String, ByVal nroRefe As String, ByVal fce As Boolean, ByVal cliente As Integer,
                               ByVal gravado21 As Decimal, ByVal iva21 As Decimal, ByVal ParamArray asociados() As Integer)
         Ejecutar("INSERT INTO Fac_cab (Mes_conta, Tipo_asi, Nro_asi, Empresa, Tipo_refe, Nro_refe, FCE, FCE_CBU, Fecha, F_vto, Cliente, Gravado_21, IVA_21, Total)" &
-                 " VALUES (@mes, 'VT', @nro, 'PRUEBA', @tipo, @refe, @fce, '0110000000000000000001', @fecha, @fecha, @cliente, @grav, @iva, @total)",
-                 "@mes", Mes, "@nro", nroAsi, "@tipo", tipo, "@refe", nroRefe, "@fce", fce, "@fecha", Date.Today, "@cliente", cliente,
+                 " VALUES (@mes, @tipoasi, @nro, @empresa, @tipo, @refe, @fce, @cbu, @fecha, @fecha, @cliente, @grav, @iva, @total)",
+                 "@mes", Mes, "@tipoasi", "VT", "@empresa", "PRUEBA", "@cbu", "0110000000000000000001", "@nro", nroAsi, "@tipo", tipo, "@refe", nroRefe, "@fce", fce, "@fecha", Date.Today, "@cliente", cliente,
                  "@grav", gravado21, "@iva", iva21, "@total", gravado21 + iva21)
         For Each asociado As Integer In asociados
-            Ejecutar("INSERT INTO Cmps_asoc VALUES (@mes, 'VT', @nro, @mes, 'VT', @asoc)", "@mes", Mes, "@nro", nroAsi, "@asoc", asociado)
+            Ejecutar("INSERT INTO Cmps_asoc VALUES (@mes, @tipoasi, @nro, @mes, @tipoasi, @asoc)", "@mes", Mes, "@tipoasi", "VT", "@nro", nroAsi, "@asoc", asociado)
         Next
     End Sub
 

@@ -2,8 +2,18 @@
 ' (FrmConsultaCAEX).
 Public Class ExteriorTests
 
+    ''' <summary>
+    ''' Adds voucher number 1 of an export type on point of sale 4, in dollars at 1000 pesos.
+    ''' </summary>
+    Private Shared Sub Exportacion(ByVal nroAsi As Integer, ByVal tipo As String, ByVal fecha As Date, ByVal total As Decimal)
+        Entorno.Ejecutar("INSERT INTO Fac_cab (Mes_conta, Tipo_asi, Nro_asi, Empresa, Tipo_refe, Nro_refe, Fecha, F_vto, Cliente, Total, Moneda, Tipo_cambio)" &
+                         " VALUES (@mes, @tipoasi, @nro, @empresa, @tipo, @refe, @fecha, @fecha, @cliente, @total, @moneda, @cambio)",
+                         "@mes", Entorno.Mes, "@tipoasi", "VT", "@nro", nroAsi, "@empresa", "PRUEBA", "@tipo", tipo, "@refe", "000400000001",
+                         "@fecha", fecha, "@cliente", 3, "@total", total, "@moneda", "DOL", "@cambio", 1000)
+    End Sub
+
     Private Shared Function Lote() As Object
-        Return Entorno.Consultar("SELECT Ultimo_Lote FROM Para_cae_lotes WHERE PtoVta = 4")
+        Return Entorno.Consultar("SELECT Ultimo_Lote FROM Para_cae_lotes WHERE PtoVta = @pto", "@pto", 4)
     End Function
 
     <Fact>
@@ -34,9 +44,8 @@ Public Class ExteriorTests
         Using entorno As New Entorno
             ' DE 1 is dated 6 days ago; FE 1 has no detail lines, so its items do not add up to its
             ' total; FE 2 is then not the next number.
-            Entorno.Ejecutar("INSERT INTO Fac_cab (Mes_conta, Tipo_asi, Nro_asi, Empresa, Tipo_refe, Nro_refe, Fecha, F_vto, Cliente, Total, Moneda, Tipo_cambio)" &
-                             " VALUES (@mes, 'VT', 6, 'PRUEBA', 'DE', '000400000001', @fecha, @fecha, 3, 1000, 'DOL', 1000)", "@mes", Entorno.Mes, "@fecha", Date.Today.AddDays(-6))
-            Entorno.Ejecutar("DELETE FROM Fac_det WHERE Nro_asi = 4")
+            Exportacion(6, "DE", Date.Today.AddDays(-6), 1000)
+            Entorno.Ejecutar("DELETE FROM Fac_det WHERE Nro_asi = @nro", "@nro", 4)
             Dim guion As Guion = entorno.EnPrincipal(
                 Sub(p)
                     Dim f As frmFactXPendientes = Entorno.Abrir(Of frmFactXPendientes)(p.FacturaciónAlExteriorToolStripMenuItem)
@@ -59,13 +68,12 @@ Public Class ExteriorTests
     Public Sub LosItemsSumanElTotalYLaNotaDeCreditoLlevaSusAsociados()
         Using entorno As New Entorno
             ' Three lines of 1000 at 7 pesos: 428.57 dollars, items 142.86 + 142.86 + 142.85.
-            Entorno.Ejecutar("UPDATE Fac_cab SET Total = 3000, Tipo_cambio = 7 WHERE Nro_asi = 4")
-            Entorno.Ejecutar("UPDATE Fac_det SET Pro_total_item = 1000 WHERE Nro_asi = 4")
-            Entorno.Ejecutar("INSERT INTO Fac_det VALUES (@mes, 'VT', 4, 3, 'Viáticos', 1000)", "@mes", Entorno.Mes)
-            Entorno.Ejecutar("INSERT INTO Fac_cab (Mes_conta, Tipo_asi, Nro_asi, Empresa, Tipo_refe, Nro_refe, Fecha, F_vto, Cliente, Total, Moneda, Tipo_cambio)" &
-                             " VALUES (@mes, 'VT', 6, 'PRUEBA', 'CE', '000400000001', @hoy, @hoy, 3, 20000, 'DOL', 1000)", "@mes", Entorno.Mes, "@hoy", Date.Today)
-            Entorno.Ejecutar("INSERT INTO Fac_det VALUES (@mes, 'VT', 6, 1, 'Bonificación', 20000)", "@mes", Entorno.Mes)
-            Entorno.Ejecutar("INSERT INTO Cmps_asoc VALUES (@mes, 'VT', 6, @mes, 'VT', 4)", "@mes", Entorno.Mes)
+            Entorno.Ejecutar("UPDATE Fac_cab SET Total = @total, Tipo_cambio = @cambio WHERE Nro_asi = @nro", "@total", 3000, "@cambio", 7, "@nro", 4)
+            Entorno.Ejecutar("UPDATE Fac_det SET Pro_total_item = @importe WHERE Nro_asi = @nro", "@importe", 1000, "@nro", 4)
+            Entorno.Ejecutar("INSERT INTO Fac_det VALUES (@mes, @tipo, @nro, @renglon, @ds, @importe)", "@mes", Entorno.Mes, "@tipo", "VT", "@nro", 4, "@renglon", 3, "@ds", "Viáticos", "@importe", 1000)
+            Exportacion(6, "CE", Date.Today, 20000)
+            Entorno.Ejecutar("INSERT INTO Fac_det VALUES (@mes, @tipo, @nro, @renglon, @ds, @importe)", "@mes", Entorno.Mes, "@tipo", "VT", "@nro", 6, "@renglon", 1, "@ds", "Bonificación", "@importe", 20000)
+            Entorno.Ejecutar("INSERT INTO Cmps_asoc VALUES (@mes, @tipo, @nro, @mes, @tipo, @asoc)", "@mes", Entorno.Mes, "@tipo", "VT", "@nro", 6, "@asoc", 4)
             Dim guion As Guion = entorno.EnPrincipal(
                 Sub(p)
                     Dim f As frmFactXPendientes = Entorno.Abrir(Of frmFactXPendientes)(p.FacturaciónAlExteriorToolStripMenuItem)

@@ -21,16 +21,16 @@ Public Class FacturacionTests
             Assert.Empty(guion.Mensajes)
             Assert.Matches("^\d{14}$", Entorno.CaeDe(1))
             Assert.Matches("^\d{14}$", Entorno.CaeDe(2))
-            Assert.Equal(Date.Today.AddDays(10), CDate(Entorno.Consultar("SELECT F_cai FROM Fac_cae WHERE Nro_asi = 1")))
+            Assert.Equal(Date.Today.AddDays(10), CDate(Entorno.Consultar("SELECT F_cai FROM Fac_cae WHERE Nro_asi = @nro", "@nro", 1)))
         End Using
     End Sub
 
     <Fact>
     Public Sub ObtenerCaeSeDetieneSinMarcaConNumeroNoSiguienteFechaViejaYRechazo()
         Using entorno As New Entorno
-            Entorno.Ejecutar("UPDATE Fac_cab SET Fecha = @fecha WHERE Nro_asi = 1", "@fecha", Date.Today.AddDays(-11))
-            Entorno.Ejecutar("UPDATE Fac_cab SET Nro_refe = '000100000005' WHERE Nro_asi = 2")
-            Entorno.Ejecutar("UPDATE Fac_cab SET Total = 700 WHERE Nro_asi = 3")
+            Entorno.Ejecutar("UPDATE Fac_cab SET Fecha = @fecha WHERE Nro_asi = @nro", "@fecha", Date.Today.AddDays(-11), "@nro", 1)
+            Entorno.Ejecutar("UPDATE Fac_cab SET Nro_refe = @refe WHERE Nro_asi = @nro", "@refe", "000100000005", "@nro", 2)
+            Entorno.Ejecutar("UPDATE Fac_cab SET Total = @total WHERE Nro_asi = @nro", "@total", 700, "@nro", 3)
             Dim guion As Guion = entorno.EnPrincipal(
                 Sub(p)
                     Dim f As frmFactPendientes = Entorno.Abrir(Of frmFactPendientes)(p.FacturaciónToolStripMenuItem)
@@ -49,7 +49,7 @@ Public Class FacturacionTests
             Assert.Equal("La fecha del comprobante debe ser, como máximo 11 días anterior a la fecha actual", guion.Mensajes(1))
             Assert.Equal("El número de factura informado 000100000005 no coincide con el obtenido desde la AFIP: 000100000001", guion.Mensajes(2))
             Assert.StartsWith("10048-ImpTotal debe ser la suma", guion.Mensajes(3))
-            Assert.Null(Entorno.Consultar("SELECT COUNT(*) FROM Fac_cae WHERE Cai IS NOT NULL HAVING COUNT(*) > 0"))
+            Assert.Null(Entorno.Consultar("SELECT Cai FROM Fac_cae"))
         End Using
     End Sub
 
