@@ -738,4 +738,10 @@ Public Class frmFactXPendientes
         Dim frmPar As New frmParametros
         frmPar.ShowDialog()
     End Sub
+
+    Private Sub chkMarcarTodas_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMarcarTodas.CheckedChanged
+        For i As Integer = 0 To griFac.RowCount - 1
+            griFac.Rows(i).Cells(0).Value = Not (griFac.Rows(i).Cells(0).Value)
+        Next
+    End Sub
 End Class

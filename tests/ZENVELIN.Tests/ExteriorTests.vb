@@ -24,7 +24,7 @@ Public Class ExteriorTests
                     Dim f As frmFactXPendientes = Entorno.Abrir(Of frmFactXPendientes)(p.FacturaciónAlExteriorToolStripMenuItem)
                     Assert.Equal(2, f.griFac.Rows.Count)
                     Assert.Equal("00000000", Entorno.UltimoMostrado(f.grdA, "FE", "0004"))
-                    Entorno.Marcar(f.griFac, "FE 000400000001", "FE 000400000002")
+                    f.chkMarcarTodas.Checked = True
                     f.cmdObtenerCae.PerformClick()
 
                     Assert.Equal(0, f.griFac.Rows.Count)
