@@ -29,7 +29,9 @@ Public Class frmAyuda
         End Select
     End Sub
     Private Sub grilla_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles grilla.DoubleClick
-        ' Column 0 must hold the id and column 1 the name, the column widened in Load.
+        ' Column 0 must hold the id and column 1 the name, the column widened in Load. An empty
+        ' grid has no current row, so a double click there does nothing.
+        If grilla.CurrentRow Is Nothing Then Exit Sub
         mId = CInt(grilla.CurrentRow.Cells(0).Value)
         mNombre = CStr(grilla.CurrentRow.Cells(1).Value)
         ' Hide, not Close, so the caller can still read Id and Nombre.

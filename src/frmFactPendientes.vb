@@ -519,7 +519,7 @@ Public Class frmFactPendientes
                     ultimoNro.PtoVta = Val(griFac.Rows(fil).Cells("Pto").Value)
                     ultimoNro.TipoComp = GetNroComp(griFac.Rows(fil).Cells("Tipo Refe").Value, griFac.Rows(fil).Cells("FCE").Value)
 
-                    ultimoNro.ObtenerUltimoNro()
+                    If IsFCE(ultimoNro.TipoComp) Then ultimoNro.ObtenerUltimoNroFCE() Else ultimoNro.ObtenerUltimoNro()
                     proxOfac = ultimoNro.Nro + 1
                     ' A zero next number means the stored last number was the -1 error marker from
                     ' FEObtenerUltNro.
@@ -684,9 +684,9 @@ Public Class frmFactPendientes
                     If griFac.Rows(fil).Cells("perc_IB").Value <> 0 Then
                         ReDim Preserve tributos(cntTributos)
                         Dim tributo As New wsw.Tributo
-                        ' The Id depends on which earlier tributos exist. IIBB gets Id 1 when
-                        ' there is no VAT perception, and Id 2 otherwise.
-                        tributo.Id = cntTributos + 1
+                        ' IIBB is a provincial tax, Id 2, whether or not a VAT perception comes
+                        ' first.
+                        tributo.Id = 2
                         ' The IIBB base also includes the exempt amount, unlike the VAT perception
                         ' base.
                         tributo.BaseImp = griFac.Rows(fil).Cells("Gravado_105").Value + griFac.Rows(fil).Cells("Gravado_21").Value + griFac.Rows(fil).Cells("Exento").Value
@@ -700,7 +700,7 @@ Public Class frmFactPendientes
                     If griFac.Rows(fil).Cells("perc_IB_Jurisdiccion2").Value <> 0 Then
                         ReDim Preserve tributos(cntTributos)
                         Dim tributo As New wsw.Tributo
-                        tributo.Id = cntTributos + 1
+                        tributo.Id = 2
                         tributo.BaseImp = griFac.Rows(fil).Cells("Gravado_105").Value + griFac.Rows(fil).Cells("Gravado_21").Value + griFac.Rows(fil).Cells("Exento").Value
                         tributo.Alic = Math.Round(griFac.Rows(fil).Cells("perc_IB_Jurisdiccion2").Value / tributo.BaseImp * 100, 2)
                         tributo.Desc = "Percepcion IIBB " & IIBBCaptionJurisdiccion2
@@ -783,7 +783,6 @@ Public Class frmFactPendientes
                     detReq(0) = det
 
                     'Comprobante
-                    ultimoNro.AgregarUno()
                     ' fir counts every selected row that reached this point, including rows the
                     ' service later rejects.
                     fir = fir + 1
@@ -829,6 +828,9 @@ Public Class frmFactPendientes
                         ' The grid row is read again here because the response carries no key to
                         ' the accounting entry.
                         ProcesaRespuesta(res, griFac.Rows(fil).Cells("Mes Conta").Value, griFac.Rows(fil).Cells("Tipo Asi").Value, griFac.Rows(fil).Cells("Nro Asi").Value, griFac.Rows(fil).Cells("Tipo Refe").Value, griFac.Rows(fil).Cells("Nro. Refe").Value)
+                        ' The cached last number advances only for a document the service
+                        ' authorized.
+                        If res.FeDetResp(0).Resultado <> "R" Then ultimoNro.AgregarUno()
                     End If
                 End If
             Next fil
@@ -1255,6 +1257,7 @@ Public Class frmFactPendientes
             If response.StatusCode = Net.HttpStatusCode.OK Then
                 result = True
             End If
+            response.Close()
         Catch wex As System.Net.WebException
             ' This exception will be raised if the server didn't return 200 - OK
             ' Try also to catch other non 200 response codes  
@@ -1319,14 +1322,13 @@ Public Class frmFactPendientes
     End Function
 
     ''' <summary>
-    ''' Each row is toggled rather than set to the checkbox state, so rows ticked by hand end up
-    ''' unticked.
+    ''' Each row is set to the checkbox state, so rows ticked by hand stay ticked.
     ''' </summary>
     Private Sub chkMarcarTodas_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkMarcarTodas.CheckedChanged
         Dim chk As New DataGridViewCheckBoxCell
         For i As Integer = 0 To griFac.RowCount - 1
 
-            griFac.Rows(i).Cells(0).Value = Not (griFac.Rows(i).Cells(0).Value)
+            griFac.Rows(i).Cells(0).Value = chkMarcarTodas.Checked
         Next
     End Sub
 

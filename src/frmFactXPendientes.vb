@@ -710,6 +710,7 @@ Public Class frmFactXPendientes
             ' This is True only when the request gets an HTTP 200 answer. Any exception, including
             ' a WebException for a non-success status, gives False.
             If Response.StatusCode = Net.HttpStatusCode.OK Then GotInternet = True
+            Response.Close()
         Catch ex As System.Net.WebException
             GotInternet = False
         Catch ex As Exception
@@ -741,7 +742,7 @@ Public Class frmFactXPendientes
 
     Private Sub chkMarcarTodas_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkMarcarTodas.CheckedChanged
         For i As Integer = 0 To griFac.RowCount - 1
-            griFac.Rows(i).Cells(0).Value = Not (griFac.Rows(i).Cells(0).Value)
+            griFac.Rows(i).Cells(0).Value = chkMarcarTodas.Checked
         Next
     End Sub
 End Class

@@ -36,6 +36,8 @@ Public Class Servidor
     Private ReadOnly autorizados As New Dictionary(Of String, String())
     ' cuit -> the last lot id WSFEXv1 accepted
     Private ReadOnly lotes As New Dictionary(Of String, Long)
+    ' each request's operation element, in the order received, for tests to read what was sent
+    Public ReadOnly Pedidos As New List(Of XElement)
     Private ticketsEmitidos, caesEmitidos As Long
 
     Public Sub New(ByVal puerto As Integer)
@@ -82,6 +84,7 @@ Public Class Servidor
             Using lector As New IO.StreamReader(ctx.Request.InputStream)
                 cuerpo = XElement.Parse(lector.ReadToEnd()).Element(Soap + "Body").Elements().First()
             End Using
+            Pedidos.Add(cuerpo)
             Try
                 cuerpo = Operar(cuerpo)
             Catch ex As FallaSoap

@@ -9,7 +9,7 @@ Friend Class Entorno
     Public Const Base As String = "zenvelin-tests.db"
     Public Shared ReadOnly Raiz As String = BuscarRaiz(AppDomain.CurrentDomain.BaseDirectory)
     Public ReadOnly Url As String
-    Private ReadOnly servidor As AfipStub.Servidor
+    Public ReadOnly Servidor As AfipStub.Servidor
 
     Public Sub New()
         IO.File.Delete(Base)
@@ -23,8 +23,8 @@ Friend Class Entorno
         libre.Start()
         Dim puerto As Integer = CType(libre.LocalEndpoint, Net.IPEndPoint).Port
         libre.Stop()
-        servidor = New AfipStub.Servidor(puerto)
-        servidor.Iniciar()
+        Servidor = New AfipStub.Servidor(puerto)
+        Servidor.Iniciar()
 
         Url = "http://127.0.0.1:" & puerto & "/"
         Global.ZENVELIN.My.MySettings.Default("ZENVELIN_wsw_Service") = Url & "wsfev1/service.asmx"
@@ -131,7 +131,7 @@ Friend Class Entorno
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        servidor.Detener()
+        Servidor.Detener()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next

@@ -22,6 +22,10 @@ Public Class FacturacionTests
             Assert.Matches("^\d{14}$", Entorno.CaeDe(1))
             Assert.Matches("^\d{14}$", Entorno.CaeDe(2))
             Assert.Equal(Date.Today.AddDays(10), CDate(Entorno.Consultar("SELECT F_cai FROM Fac_cae WHERE Nro_asi = @nro", "@nro", 1)))
+            ' FA 1 carries an IIBB perception and no VAT perception; IIBB goes as a provincial tax.
+            Dim idsDeTributos As String() = entorno.Servidor.Pedidos.SelectMany(Function(p) p.Descendants()).Where(Function(x) x.Name.LocalName = "Tributo").
+                Select(Function(t) t.Elements().First(Function(x) x.Name.LocalName = "Id").Value).ToArray()
+            Assert.Equal(New String() {"2"}, idsDeTributos)
         End Using
     End Sub
 

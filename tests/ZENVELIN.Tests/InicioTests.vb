@@ -60,7 +60,17 @@ Public Class InicioTests
     Public Sub ElLoginRechazaClaveErroneaYEmpresaInexistenteYCancelarTermina()
         Using entorno As New Entorno
             Dim guion As New Guion
+            ' With no users of this system the help's grid is empty; a double click there changes
+            ' nothing.
+            Entorno.Ejecutar("UPDATE Usuarios SET Sistema = @sistema", "@sistema", "REP")
+            guion.Paso(Of frmLogin)(Sub(l) l.cmdBuscarUsuario.PerformClick())
+            guion.Paso(Of frmAyuda)(Sub(a)
+                                        Assert.Equal(0, a.grilla.Rows.Count)
+                                        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(a.grilla, New Object() {EventArgs.Empty})
+                                        a.Close()
+                                    End Sub)
             guion.Paso(Of frmLogin)(Sub(l)
+                                        Assert.Equal("", l.txtUsuario.Text)
                                         l.txtEmpresa.Text = "1"
                                         l.txtUsuario.Text = "1"
                                         l.txtClave.Text = "otra"
