@@ -97,6 +97,13 @@ Friend Class Entorno
     End Sub
 
     ''' <summary>
+    ''' Double-clicks a grid as the mouse would, raising its DoubleClick event.
+    ''' </summary>
+    Public Shared Sub DobleClic(ByVal grilla As DataGridView)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grilla, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>
     ''' The last number shown in a number grid for a type and point of sale.
     ''' </summary>
     Public Shared Function UltimoMostrado(ByVal grilla As DataGridView, ByVal tipo As String, ByVal pto As String) As String
