@@ -1,4 +1,4 @@
-' SOLROTIA.DBL: the rules the jobs rest on, against a database built from the shipped schema.
+' SOLROTIA.DBL: the rules the forms rest on, against a database built from the shipped schema.
 Public Class DatosTests
 
     <Fact>

@@ -1,4 +1,4 @@
-' Jobs 5 and 6: Ingreso de Datos > Facturación al Exterior (frmFactXPendientes) and Consulta CAE
+' Ingreso de Datos > Facturación al Exterior (frmFactXPendientes) and Consulta CAE
 ' (FrmConsultaCAEX).
 Public Class ExteriorTests
 

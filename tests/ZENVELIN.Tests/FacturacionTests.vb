@@ -1,4 +1,4 @@
-' Job 4: Ingreso de Datos > Facturación (frmFactPendientes).
+' Ingreso de Datos > Facturación (frmFactPendientes).
 Public Class FacturacionTests
 
     <Fact>

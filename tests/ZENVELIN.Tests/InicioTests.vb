@@ -1,4 +1,4 @@
-' Jobs 1 and 2: the start with a company id, and the login.
+' The start with a company id, and the login.
 Public Class InicioTests
 
     <Fact>

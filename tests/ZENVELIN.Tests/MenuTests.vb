@@ -1,4 +1,4 @@
-' Jobs 3, 7, 8 and 9: Testeo de conexión, Acerca de..., frmParametros and Salir.
+' Testeo de conexión, Acerca de..., frmParametros and Salir.
 Public Class MenuTests
 
     <Fact>
