@@ -272,11 +272,11 @@ Public Class frmFactPendientes
         Dim ticketPrevio As New LoginTicket
         Dim ticket As LoginTicket
 
-        Dim pXmlNormalStrWsaa As String = Principal.DEFAULT_DNORIGEN
+        Dim pXmlNormalStrDnOrigen As String = Principal.DEFAULT_DNORIGEN
         Dim pXmlNormalStrWsaaWsdl As String = Principal.DEFAULT_URLWSAAWSDL
-        Dim pXmlNormalStrWsaaX As String = Principal.DEFAULT_DNDESTINO
-        Dim pXmlNormalStrServicioX As String = Principal.DEFAULT_SERVICIO
-        Dim pXmlNormalStrServicio As String = Principal.DEFAULT_SERVICIOX
+        Dim pXmlNormalStrDnDestino As String = Principal.DEFAULT_DNDESTINO
+        Dim pXmlNormalStrServicio As String = Principal.DEFAULT_SERVICIO
+        Dim pXmlNormalStrServicioX As String = Principal.DEFAULT_SERVICIOX
 
         Dim pXmlNormalStrCertSigner As String = Principal.DEFAULT_CERTSIGNER
         Dim objP As New SOLROTIA.DBL.Parametros
@@ -310,7 +310,7 @@ Public Class frmFactPendientes
         Try
             ' The token and sign from this ticket authenticate every later web-service call, so
             ' loading stops if the ticket cannot be obtained.
-            ticket.ObtenerLoginTicketResponse(pXmlNormalStrWsaa, pXmlNormalStrServicioX, pXmlNormalStrWsaaWsdl, pXmlNormalStrWsaaX, pXmlNormalStrCertSigner)
+            ticket.ObtenerLoginTicketResponse(pXmlNormalStrDnOrigen, pXmlNormalStrServicio, pXmlNormalStrWsaaWsdl, pXmlNormalStrDnDestino, pXmlNormalStrCertSigner)
 
             fe.Fecha = ticket.ExpirationTime
             fe.Token = ticket.Token

@@ -150,7 +150,7 @@ Public Class frmFactXPendientes
         Dim serviceX As String = Principal.DEFAULT_SERVICIOX
         Dim pathCertFirmante As String = Principal.DEFAULT_CERTSIGNER
         Dim ltGlobal As LoginTicket
-        Dim fec As New SOLROTIA.DBL.Parametros
+        Dim par As New SOLROTIA.DBL.Parametros
         Dim result As New wswx.Service
 
         'Obtengo ticket de autorización
@@ -182,13 +182,13 @@ Public Class frmFactXPendientes
         'Puntos de ventas
         arrPtosVta = ObtenerPtosVta()
 
-        FEAuth.Cuit = fec.ObtenerCuit()
+        FEAuth.Cuit = par.ObtenerCuit()
         FEAuth.Sign = fe.Sign
         FEAuth.Token = fe.Token
         FEAuth.Pto_venta = arrPtosVta(0)
 
         Dim AuthX As New wswx.ClsFEXAuthRequest
-        AuthX.Cuit = fec.ObtenerCuit()
+        AuthX.Cuit = par.ObtenerCuit()
         AuthX.Sign = fe.Sign
         AuthX.Token = fe.Token
         Dim w As New wswx.Service
@@ -539,7 +539,7 @@ Public Class frmFactXPendientes
         Try
             Dim Cliente As SOLROTIA.DBL.Clientes
             Dim ClR As SOLROTIA.DBL.Clientes_Rep
-            Dim ckeckboxColumn As DataGridViewCheckBoxCell
+            Dim chk As DataGridViewCheckBoxCell
             Dim flag As Boolean
             Dim i As Integer
             Dim cant As Integer = 0
@@ -549,14 +549,14 @@ Public Class frmFactXPendientes
             Dim Direccion As String
             Cliente = New SOLROTIA.DBL.Clientes
             ClR = New SOLROTIA.DBL.Clientes_Rep
-            ckeckboxColumn = New DataGridViewCheckBoxCell
+            chk = New DataGridViewCheckBoxCell
 
             For i = 0 To griFac.RowCount - 1
                 'en cada fila obtengo status y llamo a grabar
-                ckeckboxColumn.Value = griFac.Rows(i).Cells(0).EditedFormattedValue
+                chk.Value = griFac.Rows(i).Cells(0).EditedFormattedValue
 
                 'ver si la fila está seleccionada
-                flag = ckeckboxColumn.Value
+                flag = chk.Value
                 If flag Then
                     'Obtengo los datos del cliente
                     If Principal.SistemaSolrotia = "ADALL" Then
@@ -644,24 +644,24 @@ Public Class frmFactXPendientes
     ''' Types 4, 5 and any unknown type return an empty string.
     ''' </summary>
     Private Function GetTipoComp(ByVal Tipo As Integer) As String
-        Dim Nro As String = ""
+        Dim TipoComp As String = ""
         Select Case Tipo
-            Case 1 : Nro = "FA"
-            Case 2 : Nro = "DA"
-            Case 3 : Nro = "CA"
+            Case 1 : TipoComp = "FA"
+            Case 2 : TipoComp = "DA"
+            Case 3 : TipoComp = "CA"
 
-            Case 6 : Nro = "FB"
-            Case 7 : Nro = "DB"
-            Case 8 : Nro = "CB"
+            Case 6 : TipoComp = "FB"
+            Case 7 : TipoComp = "DB"
+            Case 8 : TipoComp = "CB"
 
-            Case 19 : Nro = "FE"
-            Case 20 : Nro = "DE"
-            Case 21 : Nro = "CE"
+            Case 19 : TipoComp = "FE"
+            Case 20 : TipoComp = "DE"
+            Case 21 : TipoComp = "CE"
 
             Case 4 ' Recibos 
             Case 5 ' Documento equivalente
         End Select
-        Return Nro
+        Return TipoComp
 
     End Function
 
