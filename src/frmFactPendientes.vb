@@ -1184,11 +1184,11 @@ Public Class frmFactPendientes
 
             ' The same Fac_cab record type is used for every system; only the CUIT passed differs.
             If SistemaSolrotia = "ADALL" Then
-                f.InsertarCae(CStr(objP.ObtenerCuit))
+                f.InsertarCae(objP.ObtenerCuit)
             ElseIf SistemaSolrotia = "REP" Then
-                f.InsertarCae(CStr(objP.ObtenerCuit))
+                f.InsertarCae(objP.ObtenerCuit)
             ElseIf SistemaSolrotia = "STOCK" Then
-                f.InsertarCae(CStr(objP.ObtenerCuitStock))
+                f.InsertarCae(objP.ObtenerCuitStock)
             End If
         End If
     End Sub

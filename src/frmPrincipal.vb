@@ -74,7 +74,7 @@ Public Class frmPrincipal
 
     Private Sub frmPrincipal_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Me.Text = "SOLROTIA - Módulo de Facturación electrónica local y al exterior - Webservice 2.0 - Ver: " & Application.ProductVersion.ToString
+        Me.Text = "SOLROTIA - Módulo de Facturación electrónica local y al exterior - Webservice 2.0 - Ver: " & Application.ProductVersion
 
     End Sub
 End Class
