@@ -46,7 +46,6 @@ Module Principal
             DEFAULT_CERTSIGNER = parametros.ObtenerCertificadoPath()
 
             If resultado = True Then
-                Dim MDI As New frmPrincipal
                 frmPrincipal.ShowDialog()
             End If
 

@@ -269,14 +269,12 @@ Public Class frmFactPendientes
 
     Private Sub frmFactPendientes_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim ticketPrevio As New LoginTicket
         Dim ticket As LoginTicket
 
         Dim pXmlNormalStrDnOrigen As String = Principal.DEFAULT_DNORIGEN
         Dim pXmlNormalStrWsaaWsdl As String = Principal.DEFAULT_URLWSAAWSDL
         Dim pXmlNormalStrDnDestino As String = Principal.DEFAULT_DNDESTINO
         Dim pXmlNormalStrServicio As String = Principal.DEFAULT_SERVICIO
-        Dim pXmlNormalStrServicioX As String = Principal.DEFAULT_SERVICIOX
 
         Dim pXmlNormalStrCertSigner As String = Principal.DEFAULT_CERTSIGNER
         Dim objP As New SOLROTIA.DBL.Parametros
@@ -1325,7 +1323,6 @@ Public Class frmFactPendientes
     ''' Each row is set to the checkbox state, so rows ticked by hand stay ticked.
     ''' </summary>
     Private Sub chkMarcarTodas_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkMarcarTodas.CheckedChanged
-        Dim chk As New DataGridViewCheckBoxCell
         For i As Integer = 0 To griFac.RowCount - 1
 
             griFac.Rows(i).Cells(0).Value = chkMarcarTodas.Checked

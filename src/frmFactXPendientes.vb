@@ -32,7 +32,6 @@ Public Class frmFactXPendientes
         Private cantPtosVta As Integer
         Private mMsgErr As String
         Public Sub New(ByVal PtosVta() As Integer, ByVal auth As wswx.ClsFEX_LastCMP)
-            ReDim arNros(0)
             Dim Ult As New regUltNro
             ReDim arNros(2)
             Ult.mPtoVta = PtosVta(0)
@@ -90,9 +89,7 @@ Public Class frmFactXPendientes
 
         Private Function FEObtenerUltNro(ByVal PtoVta As Integer, _
                                         ByVal TipoComp As Integer, ByVal Auth As wswx.ClsFEX_LastCMP) As Integer
-            Dim FEAuth As New wswx.ClsFEX_LastCMP
             Dim service As New wswx.Service
-            Dim RetLastCmp As New wswx.ClsFEXAuthRequest
 
             ' These fields are set on the caller's object, so after the constructor runs, FEAuth
             ' holds the point of sale and type of the last query.
@@ -141,17 +138,14 @@ Public Class frmFactXPendientes
 
     Private Sub frmFactPendientesE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim LTicket As LoginTicket = New LoginTicket
 
         Dim dnsmiPyme As String = Principal.DEFAULT_DNORIGEN
         Dim urlWsaaWsdl As String = Principal.DEFAULT_URLWSAAWSDL
         Dim dnsPyme As String = Principal.DEFAULT_DNDESTINO
-        Dim service As String = Principal.DEFAULT_SERVICIO
         Dim serviceX As String = Principal.DEFAULT_SERVICIOX
         Dim pathCertFirmante As String = Principal.DEFAULT_CERTSIGNER
         Dim ltGlobal As LoginTicket
         Dim par As New SOLROTIA.DBL.Parametros
-        Dim result As New wswx.Service
 
         'Obtengo ticket de autorización
         Try
@@ -275,7 +269,6 @@ Public Class frmFactXPendientes
 
         Dim cae As wswx.FEXResponseAuthorize
         Dim par As New SOLROTIA.DBL.Parametros
-        Dim FEXComp As New SOLROTIA.DBL.clsWSFEX
 
         'Obtengo el último número de comprobante para el punto de venta y tipo de factura
         ultimoNro.PtoVta = Val(griFac.Rows(i).Cells("pto").Value)
@@ -359,7 +352,6 @@ Public Class frmFactXPendientes
         ' retry uses a new lot Id. An error sets rta to "NO", and the check below reports it. Any
         ' value other than "S" ends the loop.
         While rta = "S"
-            cae = New wswx.FEXResponseAuthorize
             cae = service.FEXAuthorize(FEXAuthR, FEXRet)
             If cae.FEXErr.ErrCode = 0 Then
                 rta = cae.FEXResultAuth.Reproceso
@@ -402,7 +394,6 @@ Public Class frmFactXPendientes
                             ByVal Nro_Asi As String, ByVal Cotiza As Double, ByVal ServicioAgencia As Integer) As wswx.Item()
         Dim Item As wswx.Item
         Dim TBL As DataTable
-        Dim FEXComp As New SOLROTIA.DBL.clsWSFEX
         Dim Arreglo() As wswx.Item
         Dim VentasIVA1 As Double = 0
         If Principal.SistemaSolrotia = "ADALL" Then
