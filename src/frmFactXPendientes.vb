@@ -139,12 +139,12 @@ Public Class frmFactXPendientes
     Private Sub frmFactPendientesE_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
-        Dim dnsmiPyme As String = Principal.DEFAULT_DNORIGEN
+        Dim dnOrigen As String = Principal.DEFAULT_DNORIGEN
         Dim urlWsaaWsdl As String = Principal.DEFAULT_URLWSAAWSDL
-        Dim dnsPyme As String = Principal.DEFAULT_DNDESTINO
+        Dim dnDestino As String = Principal.DEFAULT_DNDESTINO
         Dim serviceX As String = Principal.DEFAULT_SERVICIOX
         Dim pathCertFirmante As String = Principal.DEFAULT_CERTSIGNER
-        Dim ltGlobal As LoginTicket
+        Dim ticket As LoginTicket
         Dim par As New SOLROTIA.DBL.Parametros
 
         'Obtengo ticket de autorización
@@ -159,15 +159,15 @@ Public Class frmFactXPendientes
             MsgBox(ex.Message)
             Exit Sub
         End Try
-        ltGlobal = New LoginTicket
+        ticket = New LoginTicket
         Try
 
             'Genero el ticket de conexión con la AFIP
-            ltGlobal.ObtenerLoginTicketResponse(dnsmiPyme, serviceX, urlWsaaWsdl, dnsPyme, pathCertFirmante)
+            ticket.ObtenerLoginTicketResponse(dnOrigen, serviceX, urlWsaaWsdl, dnDestino, pathCertFirmante)
 
-            fe.Fecha = ltGlobal.ExpirationTime
-            fe.Token = ltGlobal.Token
-            fe.Sign = ltGlobal.Sign
+            fe.Fecha = ticket.ExpirationTime
+            fe.Token = ticket.Token
+            fe.Sign = ticket.Sign
         Catch ex As Exception
             MsgBox("Error al obtener el ticket: " & ex.Message)
             Exit Sub
